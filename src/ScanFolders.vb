@@ -57,8 +57,7 @@ Public Class ScanFolders
         ' Clear the previous results:
 
         nbfilesfound = 0
-        ' The tree is not cleared here, so scanning again appends files, and a file can appear
-        ' twice under its folder.
+        TreeListView1.Nodes.Clear()
         OK_Button.Enabled = False
 
         ' Search the selected folder:

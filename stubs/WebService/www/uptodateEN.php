@@ -1,0 +1,1 @@
+<html><body><p>Your version of Report Organizer is up to date.</p></body></html>
