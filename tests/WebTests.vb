@@ -49,11 +49,15 @@ Public Class WebTests
         WebRequest.DefaultWebProxy = web.Proxy
     End Sub
 
+    ' Whether the stand-in has printed a line holding text, within five seconds.
     Private Function Received(ByVal text As String) As Boolean
-        Threading.Thread.Sleep(200)
-        SyncLock Web.Output
-            Return Web.Output.Any(Function(line) line IsNot Nothing AndAlso line.Contains(text))
-        End SyncLock
+        For i As Integer = 1 To 50
+            SyncLock Web.Output
+                If Web.Output.Any(Function(line) line IsNot Nothing AndAlso line.Contains(text)) Then Return True
+            End SyncLock
+            Threading.Thread.Sleep(100)
+        Next
+        Return False
     End Function
 
     <Fact>

@@ -19,7 +19,7 @@ Public Class TipTests
 
     <Fact>
     Public Sub TheTipsChainRunsRoundEveryTip()
-        Dim seen As New List(Of Integer) From {Settings.LastShownTip}
+        Dim seen As New List(Of Integer) From {CInt(Settings.Properties("LastShownTip").DefaultValue)}
         Do
             seen.Add(CInt(Tip(seen.Last())("NextID")))
         Loop Until seen.Last() = seen.First() OrElse seen.Count > Tips.Rows.Count + 1
