@@ -16,9 +16,10 @@ Public Class Main
                 TipToolStripMenuItem_Click(sender, e)
             End If
             If My.Settings.UpdateAtStartUp Then
-                Dim x As New dlgWebUpdate
-                x.CheckNow = True
-                x.ShowDialog()
+                Using x As New dlgWebUpdate
+                    x.CheckNow = True
+                    x.ShowDialog()
+                End Using
             End If
         Catch ex As Exception
             ShowError(ex)
@@ -71,8 +72,9 @@ Public Class Main
 
     Private Sub UpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateToolStripMenuItem.Click
         Try
-            Dim x As New dlgWebUpdate
-            x.ShowDialog()
+            Using x As New dlgWebUpdate
+                x.ShowDialog()
+            End Using
         Catch ex As Exception
             ShowError(ex)
         End Try

@@ -50,6 +50,8 @@ Public MustInherit Class ProgramTest
     End Function
 
     Private Sub Watcher_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watcher.Tick
+        ' Closed forms are let go, so that the collector can finalize them.
+        Answered.IntersectWith(Application.OpenForms.Cast(Of Form)())
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible OrElse Answered.Contains(f) Then Continue For
             Dim name As String = f.GetType().Name

@@ -75,6 +75,30 @@ Public Class WebTests
         Assert.False(Settings.UpdateAtStartUp)
     End Sub
 
+    <Fact>
+    Public Sub CheckForUpdatesFromTheMenuStillWorksAfterAnEarlierDialogIsCollected()
+        Dialogs("ScanFolders") = Sub(f) f.Close()
+        MainForm.Show()
+        Dialogs("dlgWebUpdate") = Sub(f) f.Close()
+        MainForm.UpdateToolStripMenuItem.PerformClick()
+        Dim version As String = Nothing
+        Dialogs("dlgWebUpdate") = Sub(f)
+                                      GC.Collect()
+                                      GC.WaitForPendingFinalizers()
+                                      Dim update As dlgWebUpdate = CType(f, dlgWebUpdate)
+                                      Try
+                                          update.BTCheck.PerformClick()
+                                          version = update.LBWebVersion.Text
+                                      Finally
+                                          update.Close()
+                                      End Try
+                                  End Sub
+        MainForm.UpdateToolStripMenuItem.PerformClick()
+
+        Assert.Equal("1.1.0.0", version)
+        Assert.Empty(Messages)
+    End Sub
+
     Private Function SendError(ByVal message As String) As ErrorManage
         Dim dialog As New ErrorManage With {.Message = message, .Source = "Tests", .StackTrace = "at Here"}
         dialog.Show()
