@@ -57,6 +57,7 @@ Public Class ScanFolders
         ' Clear the previous results:
 
         nbfilesfound = 0
+        Label2.Text = ""
         TreeListView1.Nodes.Clear()
         OK_Button.Enabled = False
 

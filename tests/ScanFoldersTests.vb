@@ -33,6 +33,12 @@ Public Class ScanFoldersTests
         Assert.False(dialog.TreeListView1.Nodes.Last().Nodes.First().Checked)
         root.Nodes.First().Checked = False
         Assert.True(root.Checked)
+
+        IO.Directory.CreateDirectory(IO.Path.Combine(Folder, "empty"))
+        dialog.TextBox1.Text = IO.Path.Combine(Folder, "empty")
+        dialog.OK_Button.PerformClick()
+        Assert.Equal("", dialog.Label2.Text)
+        Assert.Empty(dialog.TreeListView1.Nodes)
     End Sub
 
     <Fact>
