@@ -259,16 +259,15 @@ Public Class CXMLDb
         rep(0).Delete()
     End Sub
 
-    Public Sub DeleteReport(ByVal FullName As String)
+    Public Sub DeleteReport(ByVal DB_ID As Long, ByVal FullName As String)
         Dim REP_ID As String = ""
         Dim sDB_ID As String
-        Dim DB_ID As String = ""
         Dim rep As DataRow()
         Dim dt As DataTable
 
         dt = XMLDataSet.Tables("REPORTS")
-        rep = dt.Select("FullFileName='" & Replace(FullName, "'", "''") & "'")
-        ' FullName must be in REPORTS, or rep(0) throws.
+        rep = dt.Select("DB_ID=" & DB_ID.ToString & " and FullFileName='" & Replace(FullName, "'", "''") & "'")
+        ' FullName must be in REPORTS under this database, or rep(0) throws.
         REP_ID = rep(0)("REP_ID")
         DB_ID = rep(0)("DB_ID")
         rep(0).Delete()
@@ -289,9 +288,9 @@ Public Class CXMLDb
         rep = Nothing
 
         dt = XMLDataSet.Tables("REPORTS")
-        ' The report is matched by path only. If several databases list the same path, the first
-        ' row's REP_ID is returned.
-        rep = dt.Select("FullFileName='" & Replace(FullName, "'", "''") & "'")
+        ' The report is matched by path within this database, since several databases can list
+        ' the same path.
+        rep = dt.Select("DB_ID=" & db_id & " and FullFileName='" & Replace(FullName, "'", "''") & "'")
         rep_id = rep(0)("REP_ID")
 
         dt = Nothing

@@ -51,7 +51,7 @@ Public Class Main
             If node.ParentNode Is Nothing Then
                 G_XMLDb.DeleteDB(node.Tag)
             Else
-                G_XMLDb.DeleteReport(node.Tag)
+                G_XMLDb.DeleteReport(node.ParentNode.Tag, node.Tag)
                 G_NbReports = G_NbReports - 1
             End If
             node.Remove()
@@ -92,7 +92,7 @@ Public Class Main
             Dim node As WinControls.ListView.TreeListNode = e.Node
             If node.ParentNode Is Nothing Then Exit Sub
 
-            G_XMLDb.GetIDs(node.Tag, db_id, rep_id)
+            G_XMLDb.GetIDs(node.ParentNode.Text, node.Tag, db_id, rep_id)
             ' The first time a report is selected, a picture of it is taken from the viewer and
             ' kept in the catalogue.
             If G_XMLDb.GetImageXML(db_id, rep_id) = "" Then

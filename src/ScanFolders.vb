@@ -383,13 +383,13 @@ Public Class ScanFolders
         ' szErr will have the line with the errors.
         CrystalReportViewer1.ReportSource = szFileName
         Application.DoEvents()
-        ' A file the viewer could not load as a report has no LogOnInfo, so it is reported as
-        ' unopenable.
-        If IsNothing(CrystalReportViewer1.LogOnInfo) Then
+        ' A file the viewer could not load as a report has no LogOnInfo, and a report that reads no
+        ' database has no connection to file it under, so either is reported as unopenable.
+        If IsNothing(CrystalReportViewer1.LogOnInfo) OrElse CrystalReportViewer1.LogOnInfo.Count = 0 Then
 
             ' Add the file to the error message:
 
-            szErr &= "This report (" & szFileName & ") cannot be open." & vbNewLine
+            szErr &= "This report (" & szFileName & ") cannot be open. " & CrystalReportViewer1.Tag & vbNewLine
             CrystalReportViewer1.Tag = ""
             Return False
 
@@ -402,6 +402,7 @@ Public Class ScanFolders
             myViewer.ReportSource = szFileName
             ' Only the server name of the first connection is passed on.
             Main.G_XMLDb.MajTreeView(myViewer.LogOnInfo.Item(0).ConnectionInfo.ServerName, szFileName, Main.TreeListView1)
+            myViewer.Dispose()
             myViewer = Nothing
             Return True
         End If

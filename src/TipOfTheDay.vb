@@ -12,10 +12,15 @@ Public Class TipOfTheDay
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
-        ' The startup choice is stored only here, through Cancel or Escape.
+        ' The startup choice is stored here, through Cancel or Escape, and in FormClosing.
         My.Settings.ShowTipsAtStartup = CBShowTipsAtStartup.Checked
         DialogResult = DialogResult.Cancel
         Close()
+    End Sub
+
+    Private Sub TipOfTheDay_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        ' Closing by the title bar keeps the startup choice too.
+        My.Settings.ShowTipsAtStartup = CBShowTipsAtStartup.Checked
     End Sub
 
     Private Sub TipOfTheDay_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -54,6 +59,7 @@ Public Class TipOfTheDay
         If Not IsDBNull(dr(0).Item("image")) Then
             imageb64 = dr(0).Item("image")
         End If
+        If Not IsNothing(PictureBox2.Image) Then PictureBox2.Image.Dispose()
         If imageb64 <> "" And Not IsNothing(imageb64) Then
             PictureBox2.Image = ImageFromBase64String(dr(0).Item("image"))
         Else
@@ -80,7 +86,8 @@ Public Class TipOfTheDay
 
     Public Function ImageFromBase64String(ByVal base64 As String) As System.Drawing.Image
         Dim ms As New MemoryStream(Convert.FromBase64String(base64))
-        Dim img As Image = System.Drawing.Image.FromStream(ms)
+        ' A copy, since an image read from a stream needs that stream open for as long as it lives.
+        Dim img As Image = New Bitmap(System.Drawing.Image.FromStream(ms))
         ms.Close()
         Return img
     End Function

@@ -22,6 +22,11 @@ Public Class dlgWebUpdate
         Me.Close()
     End Sub
 
+    Private Sub dlgWebUpdate_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        ' Closing by the title bar keeps the startup choice too.
+        My.Settings.UpdateAtStartUp = CBUpdateAtStartUp.Checked
+    End Sub
+
     Private Sub BTCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTCheck.Click
         Dim wClient As New WebClient
         Dim ds As New DataSet
@@ -68,7 +73,11 @@ Public Class dlgWebUpdate
         IO.File.Delete(sTempFile)
 
         'Count visite of web page
-        shtml = wClient.DownloadString("http://www.cresusweb.com/reportorg/statvisithwbo.php?version=" & szCurrVersion & "&lang=" & Main.G_Lang & "&lic=D&win=" & Environment.OSVersion.VersionString & "&check=M")
+        ' The versions are already shown, so a failed count is let go.
+        Try
+            shtml = wClient.DownloadString("http://www.cresusweb.com/reportorg/statvisithwbo.php?version=" & szCurrVersion & "&lang=" & Main.G_Lang & "&lic=D&win=" & Environment.OSVersion.VersionString & "&check=M")
+        Catch ex As Exception
+        End Try
         shtml = Nothing
 
         GroupBox1.Visible = True

@@ -33,25 +33,26 @@ Public Class CatalogueTests
     End Sub
 
     <Fact>
-    Public Sub DeletingADatabaseTakesOnlyItsReportsAndIsSaved()
+    Public Sub DeletingADatabaseOrAReportTakesOnlyItsOwnRowsAndIsSaved()
         Dim db As CXMLDb = OpenCatalogue()
         Dim tree As New TreeListView
         db.MajTreeView("A", "/r/a1.rpt", tree)
         db.MajTreeView("B", "/r/b1.rpt", tree)
         db.MajTreeView("A", "/r/a2.rpt", tree)
+        db.MajTreeView("C", "/r/b1.rpt", tree)
         db.CloseXmlDb()
         db = OpenCatalogue()
-        MainForm.G_NbReports = 3
+        MainForm.G_NbReports = 4
 
         db.DeleteDB(1)
-        db.DeleteReport("/r/b1.rpt")
+        db.DeleteReport(3, "/r/b1.rpt")
         db.MajTreeView("C", "/r/c1.rpt", tree)
         db.CloseXmlDb()
 
-        Assert.Equal(1, MainForm.G_NbReports)
+        Assert.Equal(2, MainForm.G_NbReports)
         db = OpenCatalogue()
         Assert.Equal({"B", "C"}, Rows(db, "DATABASES").Select(Function(r) CStr(r("Description"))))
-        Assert.Equal({"/r/c1.rpt"}, Rows(db, "REPORTS").Select(Function(r) CStr(r("FullFileName"))))
+        Assert.Equal({"/r/b1.rpt 2", "/r/c1.rpt 3"}, Rows(db, "REPORTS").Select(Function(r) r("FullFileName") & " " & r("DB_ID")))
     End Sub
 
     <Fact>

@@ -28,14 +28,19 @@ Public Class MainTests
         Report("sales.rpt", "SALESSRV")
         Report("stock.rpt", "C:\Data\Stock.mdb")
         IO.File.WriteAllText(Report("sub/broken.rpt", "x"), "no server line")
+        IO.File.WriteAllText(Report("sub/blank.rpt", "x"), "blank" & vbCrLf & "NoDatabase")
         Dialogs("ScanFolders") = Sub(f)
                                      Dim scan As ScanFolders = CType(f, ScanFolders)
-                                     scan.TextBox1.Text = IO.Path.Combine(Folder, "reports")
-                                     scan.OK_Button.PerformClick()
-                                     For Each folderNode As TreeListNode In scan.TreeListView1.Nodes
-                                         folderNode.Checked = True
-                                     Next
-                                     scan.BTSelect.PerformClick()
+                                     Try
+                                         scan.TextBox1.Text = IO.Path.Combine(Folder, "reports")
+                                         scan.OK_Button.PerformClick()
+                                         For Each folderNode As TreeListNode In scan.TreeListView1.Nodes
+                                             folderNode.Checked = True
+                                         Next
+                                         scan.BTSelect.PerformClick()
+                                     Finally
+                                         scan.Close()
+                                     End Try
                                  End Sub
 
         MainForm.Show()
@@ -45,6 +50,7 @@ Public Class MainTests
         Assert.Equal(2L, MainForm.G_NbReports)
         Assert.Single(Messages)
         Assert.Contains("broken.rpt) cannot be open.", Messages(0))
+        Assert.Contains("blank.rpt) cannot be open.", Messages(0))
         MainForm.Close()
         Assert.Equal(2, XDocument.Load(CatalogueFile).Descendants("REPORTS").Count())
     End Sub
@@ -90,5 +96,11 @@ Public Class MainTests
         MainForm.TreeListView1.SelectedNode = Node("SALESSRV", "sales")
         Assert.NotNull(MainForm.PictureBox1.Image)
         Assert.Equal(stored, MainForm.G_XMLDb.GetImageXML(db_id, rep_id))
+
+        ' A report listed under a second database gets a preview of its own there.
+        MainForm.G_XMLDb.MajTreeView("OTHERSRV", Node("SALESSRV", "customers").Tag, MainForm.TreeListView1)
+        MainForm.TreeListView1.SelectedNode = Node("OTHERSRV", "customers")
+        Assert.Empty(Messages)
+        Assert.IsType(Of String)(MainForm.G_XMLDb.XMLDataSet.Tables("REPORTS").Select("DB_ID=" & Node("OTHERSRV").Tag)(0)("Image"))
     End Sub
 End Class

@@ -37,6 +37,27 @@ Public Class WebServiceStandIn
     End Sub
 End Class
 
+' Sends the visit count to a closed port of this machine and every other request to the stand-in.
+Public Class VisitCountLost
+    Implements IWebProxy
+
+    Private ReadOnly StandIn As Uri
+
+    Public Sub New(ByVal standIn As Uri)
+        Me.StandIn = standIn
+    End Sub
+
+    Public Property Credentials As ICredentials Implements IWebProxy.Credentials
+
+    Public Function GetProxy(ByVal destination As Uri) As Uri Implements IWebProxy.GetProxy
+        Return If(destination.AbsolutePath.EndsWith("statvisithwbo.php"), New Uri("http://127.0.0.1:9"), StandIn)
+    End Function
+
+    Public Function IsBypassed(ByVal host As Uri) As Boolean Implements IWebProxy.IsBypassed
+        Return False
+    End Function
+End Class
+
 ' Check for updates and the error report, against the stand-in.
 Public Class WebTests
     Inherits ProgramTest
@@ -138,5 +159,12 @@ Public Class WebTests
         Assert.True(update.BTCheck.Visible)
         Assert.True(report.BTSendError.Enabled)
         Assert.False(report.IsDisposed)
+
+        ' A visit count that gets no answer leaves the versions shown.
+        WebRequest.DefaultWebProxy = New VisitCountLost(Web.Proxy.Address)
+        update.BTCheck.PerformClick()
+        Assert.Equal("1.1.0.0", update.LBWebVersion.Text)
+        Assert.True(update.GroupBox1.Visible)
+        Assert.Equal(2, Messages.Count)
     End Sub
 End Class

@@ -1,7 +1,8 @@
 ' Stand-in for the Crystal Reports viewer runtime (CrystalDecisions.Windows.Forms), which can't be
 ' had here. A report for this stand-in is a text file holding a line ServerName=<server, or the
 ' path of an .mdb>: setting ReportSource to its path fills LogOnInfo with that server and paints
-' the report's text on the viewer. Any other file raises Error and leaves LogOnInfo Nothing.
+' the report's text on the viewer. A report that reads no database holds a line NoDatabase
+' instead, and its LogOnInfo is empty. Any other file raises Error and leaves LogOnInfo Nothing.
 Imports System.Drawing
 Imports System.IO
 Imports CrystalDecisions.Shared
@@ -53,6 +54,10 @@ Namespace CrystalDecisions.Windows.Forms
                             _LogOnInfo = New TableLogOnInfos
                             _LogOnInfo.Add(New TableLogOnInfo)
                             _LogOnInfo(0).ConnectionInfo.ServerName = line.Substring("ServerName=".Length)
+                            reportText = text
+                            Exit For
+                        ElseIf line = "NoDatabase" Then
+                            _LogOnInfo = New TableLogOnInfos
                             reportText = text
                             Exit For
                         End If
