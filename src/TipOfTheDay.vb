@@ -74,7 +74,7 @@ Public Class TipOfTheDay
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Function ImageToBase64String(ByVal image As System.Drawing.Image, ByVal format As CrystalDecisions.Shared.ImageFormat) As String
+    Private Function ImageToBase64String(ByVal image As System.Drawing.Image, ByVal format As System.Drawing.Imaging.ImageFormat) As String
         Dim ms As New MemoryStream()
         Dim base64 As String
 

@@ -14,7 +14,4 @@ Namespace CrystalDecisions.Shared
         Public Property ServerName As String
     End Class
 
-    Public Class ImageFormat
-    End Class
-
 End Namespace
