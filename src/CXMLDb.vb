@@ -122,7 +122,7 @@ Public Class CXMLDb
         Dim DB_ID As Long = -1
         Dim NomBase As String
         Dim rep As DataRow = Nothing
-        Dim REP_ID As Long = -1
+        Dim NewDB_ID As Long = -1
         Dim Newrep As DataRow
 
         Dim n As New WinControls.ListView.TreeListNode
@@ -148,9 +148,8 @@ Public Class CXMLDb
             Dim objDB_Id = CType(dt.Compute("max(DB_ID) + 1", ""), Object)
             rep = dt.NewRow()
             rep("DB_ID") = IIf(IsDBNull(objDB_Id), 1, objDB_Id)
-            ' Despite its name, REP_ID here holds the new DB_ID, which the first report row below
-            ' uses.
-            REP_ID = rep("DB_ID")
+            ' The first report row below goes under this new DB_ID.
+            NewDB_ID = rep("DB_ID")
             If NomBDD.Length > 4 Then
                 If LCase(NomBDD.Substring(NomBDD.Length - 4)) = ".mdb" Then
                     NomBDD = IO.Path.GetFileName(NomBDD)
@@ -173,7 +172,7 @@ Public Class CXMLDb
             Dim objRep_Id = CType(dt.Compute("max(REP_ID) + 1", ""), Object)
             Newrep = dt.NewRow()
             Newrep("REP_ID") = IIf(IsDBNull(objRep_Id), 1, objRep_Id)
-            Newrep("DB_ID") = REP_ID
+            Newrep("DB_ID") = NewDB_ID
             Newrep("FullFileName") = CheminCompletReport
             Newrep("ReportName") = IO.Path.GetFileNameWithoutExtension(CheminCompletReport)
             dt.Rows.Add(Newrep)
@@ -261,7 +260,7 @@ Public Class CXMLDb
 
     Public Sub DeleteReport(ByVal DB_ID As Long, ByVal FullName As String)
         Dim REP_ID As String = ""
-        Dim sDB_ID As String
+        Dim filename As String
         Dim rep As DataRow()
         Dim dt As DataTable
 
@@ -272,8 +271,8 @@ Public Class CXMLDb
         DB_ID = rep(0)("DB_ID")
         rep(0).Delete()
 
-        sDB_ID = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\ReportOrganizer", DB_ID & "_" & REP_ID & ".png")
-        If IO.File.Exists(sDB_ID) Then IO.File.Delete(sDB_ID)
+        filename = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\ReportOrganizer", DB_ID & "_" & REP_ID & ".png")
+        If IO.File.Exists(filename) Then IO.File.Delete(filename)
 
     End Sub
 
