@@ -70,7 +70,7 @@ Public Class CXMLDb
         If bErreur Then
             With XMLDataSet.Tables("VERSION")
                 Dim dr As DataRow = .NewRow()
-                dr("VersionApp") = String.Format("{0}", My.Application.Info.Version.ToString())
+                dr("VersionApp") = My.Application.Info.Version.ToString()
                 .Rows.Add(dr)
             End With
         End If
@@ -145,7 +145,7 @@ Public Class CXMLDb
         If dr.Length = 0 Then
             ' On an empty table max() gives DBNull, so the first id is 1. With ids 1 and 3 the
             ' next is 4.
-            Dim objDB_Id = CType(dt.Compute("max(DB_ID) + 1", ""), Object)
+            Dim objDB_Id = dt.Compute("max(DB_ID) + 1", "")
             rep = dt.NewRow()
             rep("DB_ID") = IIf(IsDBNull(objDB_Id), 1, objDB_Id)
             ' The first report row below goes under this new DB_ID.
@@ -169,7 +169,7 @@ Public Class CXMLDb
 
 
             dt = XMLDataSet.Tables("REPORTS")
-            Dim objRep_Id = CType(dt.Compute("max(REP_ID) + 1", ""), Object)
+            Dim objRep_Id = dt.Compute("max(REP_ID) + 1", "")
             Newrep = dt.NewRow()
             Newrep("REP_ID") = IIf(IsDBNull(objRep_Id), 1, objRep_Id)
             Newrep("DB_ID") = NewDB_ID
@@ -193,7 +193,7 @@ Public Class CXMLDb
                 Newrep = Nothing
                 dt = Nothing
                 dt = XMLDataSet.Tables("REPORTS")
-                Dim objRep_Id = CType(dt.Compute("max(REP_ID) + 1", ""), Object)
+                Dim objRep_Id = dt.Compute("max(REP_ID) + 1", "")
                 Newrep = dt.NewRow()
                 Newrep("REP_ID") = IIf(IsDBNull(objRep_Id), 1, objRep_Id)
                 Newrep("DB_ID") = DB_ID

@@ -11,7 +11,7 @@ Public Class ErrorManage
     Public Message As String
     Public Source As String
     Public StackTrace As String
-    Dim szCurrVersion As String = CStr(My.Application.Info.Version.ToString)
+    Dim szCurrVersion As String = My.Application.Info.Version.ToString
 
     Private Sub BTDontSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTDontSend.Click
         ' Declining returns OK while sending returns Cancel, so the caller can tell them apart.

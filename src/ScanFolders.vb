@@ -66,7 +66,7 @@ Public Class ScanFolders
         Me.Cursor = Cursors.WaitCursor
         bScanning = True
         My.Settings.ScanFoldersPath = TextBox1.Text
-        SearchFolder(TextBox1.Text.ToString)
+        SearchFolder(TextBox1.Text)
         bScanning = False
         Me.Cursor = Cursors.Default
         OK_Button.Enabled = True

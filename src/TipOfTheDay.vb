@@ -25,8 +25,7 @@ Public Class TipOfTheDay
 
     Private Sub TipOfTheDay_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CBShowTipsAtStartup.Checked = My.Settings.ShowTipsAtStartup
-        Dim LastShownTip As Integer = My.Settings.LastShownTip
-        DisplayNextTip(LastShownTip)
+        DisplayNextTip(My.Settings.LastShownTip)
 
     End Sub
     ''' <summary>

@@ -5,7 +5,7 @@ Imports System.IO
 
 Public Class dlgWebUpdate
     Public CheckNow As Boolean = False
-    Dim szCurrVersion As String = String.Format("{0}", My.Application.Info.Version.ToString)
+    Dim szCurrVersion As String = My.Application.Info.Version.ToString
 
     Private Sub dlgWebUpdate_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LBCurrVersion.Text = szCurrVersion
@@ -58,7 +58,7 @@ Public Class dlgWebUpdate
         UpdDtTable = ds.Tables("UPDATES")
         MySelect = UpdDtTable.Select("Lang='" & Main.G_Lang & "'")
         MyReleaseDate = CDate(MySelect(0).Item("ReleaseDate"))
-        LBReleaseDate.Text = Format(MyReleaseDate, My.Application.Culture.DateTimeFormat.ShortDatePattern.ToString)
+        LBReleaseDate.Text = Format(MyReleaseDate, My.Application.Culture.DateTimeFormat.ShortDatePattern)
         MyVersion = CStr(MySelect(0).Item("Version"))
         LBWebVersion.Text = MyVersion
         svURL = CStr(MySelect(0).Item("URL"))
@@ -68,7 +68,7 @@ Public Class dlgWebUpdate
         Else
             WebBrowser1.Navigate(svURL)
         End If
-        GroupBox1.Location = New Size(21, 75)
+        GroupBox1.Location = New Point(21, 75)
 
         IO.File.Delete(sTempFile)
 
